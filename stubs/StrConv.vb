@@ -1,0 +1,41 @@
+' Stand-in for the Chinese conversions of Microsoft.VisualBasic's StrConv, which throw
+' PlatformNotSupportedException under Mono. Being in the program's root namespace, this StrConv is
+' found before the imported one. VbStrConv.SimplifiedChinese and VbStrConv.TraditionalChinese are
+' handed to the system's OpenCC library (Debian's libopencc1.1 with libopencc-data); any other
+' conversion goes on to Microsoft.VisualBasic.
+Imports System.Runtime.InteropServices
+Imports System.Text
+
+Module StrConvStandIn
+
+    Private Declare Function opencc_open Lib "libopencc.so.1.1" (ByVal configFileName As String) As IntPtr
+    Private Declare Function opencc_convert_utf8 Lib "libopencc.so.1.1" (ByVal opencc As IntPtr, ByVal input As Byte(), ByVal length As UIntPtr) As IntPtr
+    Private Declare Sub opencc_convert_utf8_free Lib "libopencc.so.1.1" (ByVal str As IntPtr)
+    Private Declare Function opencc_close Lib "libopencc.so.1.1" (ByVal opencc As IntPtr) As Integer
+
+    Public Function StrConv(ByVal str As String, ByVal Conversion As VbStrConv, Optional ByVal LocaleID As Integer = 0) As String
+        Dim config As String
+        If Conversion = VbStrConv.SimplifiedChinese Then
+            config = "t2s.json"
+        ElseIf Conversion = VbStrConv.TraditionalChinese Then
+            config = "s2t.json"
+        Else
+            Return Strings.StrConv(str, Conversion, LocaleID)
+        End If
+
+        Dim converter As IntPtr = opencc_open(config)
+        Dim input() As Byte = Encoding.UTF8.GetBytes(str)
+        Dim output As IntPtr = opencc_convert_utf8(converter, input, New UIntPtr(CUInt(input.Length)))
+        ' the result is a NUL-terminated UTF-8 string that OpenCC allocated.
+        Dim length As Integer = 0
+        While Marshal.ReadByte(output, length) <> 0
+            length += 1
+        End While
+        Dim bytes(length - 1) As Byte
+        Marshal.Copy(output, bytes, 0, length)
+        opencc_convert_utf8_free(output)
+        opencc_close(converter)
+        Return Encoding.UTF8.GetString(bytes)
+    End Function
+
+End Module
