@@ -439,11 +439,15 @@ Public Class Form1
 
     End Sub
 
-    Private Sub DataGridView_CellValidating(sender As Object, e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridView3.CellValidating, DataGridView2.CellValidating, DataGridView5.CellValidating, DataGridView4.CellValidating, DataGridView1.CellValidating
+    ''' <summary>
+    ''' Mono parses the typed text before it raises CellValidating, so text that the Integer columns
+    ''' can't hold raises DataError instead, and is checked here too.
+    ''' </summary>
+    Private Sub DataGridView_CellValidating(sender As Object, e As System.EventArgs) Handles DataGridView3.CellValidating, DataGridView2.CellValidating, DataGridView5.CellValidating, DataGridView4.CellValidating, DataGridView1.CellValidating, DataGridView2.DataError, DataGridView3.DataError, DataGridView4.DataError, DataGridView5.DataError
 
         ' Confirm that the cell is in edit mode. 
         Dim dgv As DataGridView = CType(sender, DataGridView)
-        Dim dgc As DataGridViewCell = dgv(e.ColumnIndex, e.RowIndex)
+        Dim dgc As DataGridViewCell = dgv.CurrentCell
         ' Only cells being edited are checked. With EditOnEnter every focused cell is in edit
         ' mode, and read-only cells never are.
         If dgc.IsInEditMode Then
@@ -469,6 +473,9 @@ Public Class Form1
             ' The limited value is written back into the editing control, so the cell commits the
             ' adjusted number rather than what was typed.
             boundCell.Text = tempItems
+            ' Mono commits the text as it was typed after this event, so the checked number is
+            ' set again once that is done.
+            dgv.BeginInvoke(Sub() dgc.Value = tempItems)
         End If
     End Sub
 
