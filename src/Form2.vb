@@ -1,7 +1,7 @@
 Public Class Form2
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        System.Diagnostics.Process.Start("http://bbs.52miji.com/?fromuid=000000")
+        Process.Start("http://bbs.52miji.com/?fromuid=000000")
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
