@@ -307,7 +307,9 @@ Public Class Form1
 
         'Checks to see if the column index was 0, corresponding to the button cells, and that the rowindex is not negative, otherwise you may get index out of bounds exception later
         If e.ColumnIndex = 0 And e.RowIndex > -1 Then
-            DataGridView2.Rows.Remove(DataGridView2.Rows(e.RowIndex))
+            ' The row is deleted from the bound table: Mono's Rows.Remove takes it off the grid
+            ' only, and the grid would then show the table's rows shifted.
+            DataGridView2.Rows(e.RowIndex).DataBoundItem.Delete()
             ' The count box is kept in step with the rows by hand. Its text is converted to a
             ' number, decreased by one, and stored back as text.
             TextBox_itemsN.Text -= 1
@@ -318,7 +320,7 @@ Public Class Form1
 
         'Checks to see if the column index was 0, corresponding to the button cells, and that the rowindex is not negative, otherwise you may get index out of bounds exception later
         If e.ColumnIndex = 0 And e.RowIndex > -1 Then
-            DataGridView3.Rows.Remove(DataGridView3.Rows(e.RowIndex))
+            DataGridView3.Rows(e.RowIndex).DataBoundItem.Delete()
             TextBox_weaponsN.Text -= 1
         End If
     End Sub
@@ -326,7 +328,7 @@ Public Class Form1
     Private Sub DataGridView4_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView4.CellClick
         'Checks to see if the column index was 0, corresponding to the button cells, and that the rowindex is not negative, otherwise you may get index out of bounds exception later
         If e.ColumnIndex = 0 And e.RowIndex > -1 Then
-            DataGridView4.Rows.Remove(DataGridView4.Rows(e.RowIndex))
+            DataGridView4.Rows(e.RowIndex).DataBoundItem.Delete()
             TextBox_armorsN.Text -= 1
         End If
     End Sub
@@ -334,7 +336,7 @@ Public Class Form1
     Private Sub DataGridView5_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView5.CellClick
         'Checks to see if the column index was 0, corresponding to the button cells, and that the rowindex is not negative, otherwise you may get index out of bounds exception later
         If e.ColumnIndex = 0 And e.RowIndex > -1 Then
-            DataGridView5.Rows.Remove(DataGridView5.Rows(e.RowIndex))
+            DataGridView5.Rows(e.RowIndex).DataBoundItem.Delete()
             TextBox_skillsN.Text -= 1
         End If
     End Sub
@@ -426,11 +428,12 @@ Public Class Form1
         For i As Integer = 0 To DataGridView6.RowCount - 1
             Dim Com As DataGridViewComboBoxCell
             Com = DataGridView6.Rows(i).Cells(0)
+            ' Mono's combo cell keeps the name that was chosen (是 or 否) instead of its value.
             If Com.Value Is Nothing Then
                 tab6TF(i) = "?"
-            ElseIf Com.Value.Equals("1") Then 'win XP normal codeing, 1 = true , 0 = false                    
+            ElseIf Com.Value.Equals("1") Or Com.Value.Equals("是") Then 'win XP normal codeing, 1 = true , 0 = false                    
                 tab6TF(i) = "1"
-            ElseIf Com.Value.Equals("0") Then 'win XP normal codeing, 1 = true , 0 = false                    
+            ElseIf Com.Value.Equals("0") Or Com.Value.Equals("否") Then 'win XP normal codeing, 1 = true , 0 = false                    
                 tab6TF(i) = "0"
             Else
                 tab6TF(i) = "?"
