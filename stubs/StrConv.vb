@@ -1,8 +1,8 @@
 ' Stand-in for the Chinese conversions of Microsoft.VisualBasic's StrConv, which throw
 ' PlatformNotSupportedException under Mono. Being in the program's root namespace, this StrConv is
-' found before the imported one. VbStrConv.SimplifiedChinese and VbStrConv.TraditionalChinese are
-' handed to the system's OpenCC library (Debian's libopencc1.1 with libopencc-data); any other
-' conversion goes on to Microsoft.VisualBasic.
+' found before the imported one. It does the two conversions that the program calls,
+' VbStrConv.SimplifiedChinese and VbStrConv.TraditionalChinese, with the system's OpenCC library
+' (Debian's libopencc1.1 with libopencc-data).
 Imports System.Runtime.InteropServices
 Imports System.Text
 
@@ -14,16 +14,7 @@ Module StrConvStandIn
     Private Declare Function opencc_close Lib "libopencc.so.1.1" (ByVal opencc As IntPtr) As Integer
 
     Public Function StrConv(ByVal str As String, ByVal Conversion As VbStrConv, Optional ByVal LocaleID As Integer = 0) As String
-        Dim config As String
-        If Conversion = VbStrConv.SimplifiedChinese Then
-            config = "t2s.json"
-        ElseIf Conversion = VbStrConv.TraditionalChinese Then
-            config = "s2t.json"
-        Else
-            Return Strings.StrConv(str, Conversion, LocaleID)
-        End If
-
-        Dim converter As IntPtr = opencc_open(config)
+        Dim converter As IntPtr = opencc_open(If(Conversion = VbStrConv.SimplifiedChinese, "t2s.json", "s2t.json"))
         Dim input() As Byte = Encoding.UTF8.GetBytes(str)
         Dim output As IntPtr = opencc_convert_utf8(converter, input, New UIntPtr(CUInt(input.Length)))
         ' the result is a NUL-terminated UTF-8 string that OpenCC allocated.
