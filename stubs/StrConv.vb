@@ -17,16 +17,11 @@ Module StrConvStandIn
         Dim converter As IntPtr = opencc_open(If(Conversion = VbStrConv.SimplifiedChinese, "t2s.json", "s2t.json"))
         Dim input() As Byte = Encoding.UTF8.GetBytes(str)
         Dim output As IntPtr = opencc_convert_utf8(converter, input, New UIntPtr(CUInt(input.Length)))
-        ' the result is a NUL-terminated UTF-8 string that OpenCC allocated.
-        Dim length As Integer = 0
-        While Marshal.ReadByte(output, length) <> 0
-            length += 1
-        End While
-        Dim bytes(length - 1) As Byte
-        Marshal.Copy(output, bytes, 0, length)
+        ' the result is a NUL-terminated UTF-8 string that OpenCC allocated; Mono's Ansi is UTF-8.
+        Dim converted As String = Marshal.PtrToStringAnsi(output)
         opencc_convert_utf8_free(output)
         opencc_close(converter)
-        Return Encoding.UTF8.GetString(bytes)
+        Return converted
     End Function
 
 End Module
