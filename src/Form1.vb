@@ -421,6 +421,18 @@ Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Mono opens the combo on its first item, whatever the cell holds: it starts at the state
+    ''' kept for the row instead (是 is item 0, 否 item 1, "?" none), so a cell left without a
+    ''' choice keeps it. Mono turns -1 set after 否 into 是, so the index is set twice.
+    ''' </summary>
+    Private Sub DataGridView6_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView6.EditingControlShowing
+        Dim Com As ComboBox = e.Control
+        Dim index As Integer = "10".IndexOf(tab6TF(DataGridView6.CurrentCell.RowIndex))
+        Com.SelectedIndex = index
+        Com.SelectedIndex = index
+    End Sub
+
+    ''' <summary>
     ''' Rebuilds every entry of tab6TF from the combo cells after any edit. A cleared or unexpected
     ''' value becomes "?" and is skipped on save.
     ''' </summary>

@@ -215,6 +215,10 @@ Public Class FormTests
         Dim form = ShowForm1()
         Try
             ChooseSave(form, file)
+            form.TabControl1.SelectedIndex = 5
+            ' Entered and left without a choice: a false and an unknown flag.
+            form.DataGridView6.CurrentCell = form.DataGridView6(0, 2)
+            form.DataGridView6.CurrentCell = form.DataGridView6(0, 6)
             ChooseFlag(form, 5, "是")
             form.TabControl1.SelectedIndex = 0
             form.DataGridView6(0, 5).Value = Nothing
