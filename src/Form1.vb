@@ -485,12 +485,15 @@ Public Class Form1
             ElseIf tempItems >= 999999999 Then
                 tempItems = 999999999
             End If
+            ' Mono commits the text as it was typed after this event, so a number that the check
+            ' changed is set again once that is done. An unchanged one is left alone: a button
+            ' that took the focus from the cell may have set a new value by then.
+            If boundCell.Text <> CStr(tempItems) Then
+                dgv.BeginInvoke(Sub() dgc.Value = tempItems)
+            End If
             ' The limited value is written back into the editing control, so the cell commits the
             ' adjusted number rather than what was typed.
             boundCell.Text = tempItems
-            ' Mono commits the text as it was typed after this event, so the checked number is
-            ' set again once that is done.
-            dgv.BeginInvoke(Sub() dgc.Value = tempItems)
         End If
     End Sub
 

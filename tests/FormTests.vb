@@ -171,7 +171,11 @@ Public Class FormTests
             ClickCell(items, 0, 0)
             Assert.Equal({"200,99", "1,1"}, Rows(items, 1, 2))
             Assert.Equal("2", form.TextBox_itemsN.Text)
+            ' The amount being edited loses the focus to the button before its click, as with the mouse.
+            items.CurrentCell = items(2, 1)
+            form.ButtonAll99_2.Focus()
             form.ButtonAll99_2.PerformClick()
+            Application.DoEvents()
             Assert.Equal({"200,99", "1,99"}, Rows(items, 1, 2))
             form.ButtonAllEqual_2.PerformClick()
             Assert.Equal({"200,200", "1,1"}, Rows(items, 1, 2))
