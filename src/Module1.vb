@@ -50,15 +50,18 @@ Module Module1
             j = j + 1
             writer.Write(b)
             If b = signFromBytes(0) Then
+                foundTFSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                 For y As Integer = 1 To signFromBytes.Length - 1
+                    If j = fileLength Then Exit For  'a partial match at the end of the file is no match.
                     b = reader.ReadByte
                     j = j + 1
                     writer.Write(b)
-                    If b <> signFromBytes(y) Then  'if any subsequent letter in the search fails, stop looking.
+                    If b <> signFromBytes(y) Then  'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
+                        f_stream.Seek(-y, SeekOrigin.Current)
+                        f_stream2.Seek(-y, SeekOrigin.Current)
+                        j = j - y
                         Exit For
                     Else   'if they are all checked, then stop at the last character and break at the while loop.
-                        ' a match is only confirmed inside this inner loop, so only markers of two
-                        ' or more bytes are ever reported as found.
                         If y = signFromBytes.Length - 1 Then
                             foundTFSign = True
                             Exit For
@@ -147,15 +150,18 @@ Module Module1
         j = 0
         While Not foundTFSign And j < reader.BaseStream.Length - 1
             If reader.ReadByte() = signFromBytes(0) Then
+                foundTFSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                 For x As Integer = 1 To signFromBytes.Length - 1
+                    If reader.BaseStream.Position = reader.BaseStream.Length Then Exit For  'a partial match at the end of the file is no match.
                     If reader.ReadByte() = signFromBytes(x) Then
                         j = j + 1
                         If x = signFromBytes.Length - 1 Then
                             foundTFSign = True
                             Exit For
                         End If
-                    Else    'if any subsequent letter in the search fails, stop looking.
-                        j = j + 1
+                    Else    'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
+                        reader.BaseStream.Seek(-x, SeekOrigin.Current)
+                        j = j - x + 1
                         Exit For
                     End If
                 Next
@@ -219,11 +225,16 @@ Module Module1
             j = j + 1
             writer.Write(b)
             If b = signFromBytes(0) Then
+                foundSkillsSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                 For y As Integer = 1 To signFromBytes.Length - 1
+                    If j = fileLength Then Exit For  'a partial match at the end of the file is no match.
                     b = reader.ReadByte
                     j = j + 1
                     writer.Write(b)
-                    If b <> signFromBytes(y) Then  'if any subsequent letter in the search fails, stop looking.
+                    If b <> signFromBytes(y) Then  'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
+                        f_stream.Seek(-y, SeekOrigin.Current)
+                        f_stream2.Seek(-y, SeekOrigin.Current)
+                        j = j - y
                         Exit For
                     Else   'if they are all checked, then stop at the last character and break at the while loop.
                         If y = signFromBytes.Length - 1 Then
@@ -404,15 +415,18 @@ Module Module1
         While Not foundItemSign And j < reader.BaseStream.Length - 1
             If reader.ReadByte() = signFromBytes(0) Then
 
+                foundItemSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                 For x As Integer = 1 To signFromBytes.Length - 1
+                    If reader.BaseStream.Position = reader.BaseStream.Length Then Exit For  'a partial match at the end of the file is no match.
                     If reader.ReadByte() = signFromBytes(x) Then
                         j = j + 1
                         If x = signFromBytes.Length - 1 Then
                             foundItemSign = True
                             Exit For
                         End If
-                    Else    'if any subsequent letter in the search fails, stop looking.
-                        j = j + 1
+                    Else    'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
+                        reader.BaseStream.Seek(-x, SeekOrigin.Current)
+                        j = j - x + 1
                         Exit For
                     End If
                 Next
@@ -504,11 +518,16 @@ Module Module1
             j = j + 1
             writer.Write(b)
             If b = signFromBytes(0) Then
+                foundItemSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                 For y As Integer = 1 To signFromBytes.Length - 1
+                    If j = fileLength Then Exit For  'a partial match at the end of the file is no match.
                     b = reader.ReadByte
                     j = j + 1
                     writer.Write(b)
-                    If b <> signFromBytes(y) Then  'if any subsequent letter in the search fails, stop looking.
+                    If b <> signFromBytes(y) Then  'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
+                        f_stream.Seek(-y, SeekOrigin.Current)
+                        f_stream2.Seek(-y, SeekOrigin.Current)
+                        j = j - y
                         Exit For
                     Else   'if they are all checked, then stop at the last character and break at the while loop.
                         If y = signFromBytes.Length - 1 Then
@@ -674,15 +693,18 @@ Module Module1
         j = 0
         While Not foundItemSign And j < reader.BaseStream.Length - 1
             If reader.ReadByte() = signFromBytes(0) Then
+                foundItemSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                 For x As Integer = 1 To signFromBytes.Length - 1
+                    If reader.BaseStream.Position = reader.BaseStream.Length Then Exit For  'a partial match at the end of the file is no match.
                     If reader.ReadByte() = signFromBytes(x) Then
                         j = j + 1
                         If x = signFromBytes.Length - 1 Then
                             foundItemSign = True
                             Exit For
                         End If
-                    Else    'if any subsequent letter in the search fails, stop looking.
-                        j = j + 1
+                    Else    'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
+                        reader.BaseStream.Seek(-x, SeekOrigin.Current)
+                        j = j - x + 1
                         Exit For
                     End If
                 Next
@@ -761,15 +783,18 @@ Module Module1
         j = 0
         While Not foundSign And j < reader.BaseStream.Length - 1
             If reader.ReadByte() = signFromBytes(0) Then
+                foundSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                 For x As Integer = 1 To signFromBytes.Length - 1
+                    If reader.BaseStream.Position = reader.BaseStream.Length Then Exit For  'a partial match at the end of the file is no match.
                     If reader.ReadByte() = signFromBytes(x) Then
                         j = j + 1
                         If x = signFromBytes.Length - 1 Then
                             foundSign = True
                             Exit For
                         End If
-                    Else    'if any subsequent letter in the search fails, stop looking.
-                        j = j + 1
+                    Else    'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
+                        reader.BaseStream.Seek(-x, SeekOrigin.Current)
+                        j = j - x + 1
                         Exit For
                     End If
                 Next
@@ -830,15 +855,18 @@ Module Module1
         For k = 0 To n - 1
             While (Not foundSign And j < reader.BaseStream.Length - 1)
                 If reader.ReadByte() = signFromBytes(0) Then
+                    foundSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                     For x As Integer = 1 To signFromBytes.Length - 1
+                        If reader.BaseStream.Position = reader.BaseStream.Length Then Exit For  'a partial match at the end of the file is no match.
                         If reader.ReadByte() = signFromBytes(x) Then
                             j = j + 1
                             If x = signFromBytes.Length - 1 Then
                                 foundSign = True
                                 Exit For
                             End If
-                        Else    'if any subsequent letter in the search fails, stop looking.
-                            j = j + 1
+                        Else    'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
+                            reader.BaseStream.Seek(-x, SeekOrigin.Current)
+                            j = j - x + 1
                             Exit For
                         End If
                     Next
@@ -912,11 +940,16 @@ Module Module1
                 j = j + 1
                 writer.Write(b)
                 If b = signFromBytes(0) Then
+                    foundSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                     For y As Integer = 1 To signFromBytes.Length - 1
+                        If j = fileLength Then Exit For  'a partial match at the end of the file is no match.
                         b = reader.ReadByte
                         j = j + 1
                         writer.Write(b)
-                        If b <> signFromBytes(y) Then  'if any subsequent letter in the search fails, stop looking.
+                        If b <> signFromBytes(y) Then  'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
+                            f_stream.Seek(-y, SeekOrigin.Current)
+                            f_stream2.Seek(-y, SeekOrigin.Current)
+                            j = j - y
                             Exit For
                         Else   'if they are all checked, then stop at the last character and break at the while loop.
                             If y = signFromBytes.Length - 1 Then
@@ -1044,11 +1077,16 @@ Module Module1
             j = j + 1
             writer.Write(b)
             If b = signFromBytes(0) Then
+                foundSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                 For y As Integer = 1 To signFromBytes.Length - 1
+                    If j = fileLength Then Exit For  'a partial match at the end of the file is no match.
                     b = reader.ReadByte
                     j = j + 1
                     writer.Write(b)
-                    If b <> signFromBytes(y) Then  'if any subsequent letter in the search fails, stop looking.
+                    If b <> signFromBytes(y) Then  'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
+                        f_stream.Seek(-y, SeekOrigin.Current)
+                        f_stream2.Seek(-y, SeekOrigin.Current)
+                        j = j - y
                         Exit For
                     Else   'if they are all checked, then stop at the last character and break at the while loop.
                         If y = signFromBytes.Length - 1 Then

@@ -32,7 +32,7 @@ Public Class Module1Tests
 
     <Fact>
     Public Sub AWriteToAMissingKeyLeavesTheFileAsItWas()
-        Dim data = Bytes(":", 11, "@stepsi", 6, ":", 12, "@hiddenT")
+        Dim data = Bytes(":", 11, "@stepsi", 6, ":", 12, "@hiddenT", ":", 14, "@immor")
         Dim file = NewFile(data)
         Assert.False(writeValue("@goldi", file, 5))
         Assert.False(writeItems("@items{", file, {"1", "1"}))
@@ -44,7 +44,7 @@ Public Class Module1Tests
 
     <Fact>
     Public Sub AMissingKeyOrFileReadsAsUnknown()
-        Dim file = NewFile(Bytes(":", 11, "@stepsi", 6, ":", 12, "@hiddenT"))
+        Dim file = NewFile(Bytes(":", 11, "@stepsi", 6, ":", 12, "@hiddenT", ":", 14, "@immor"))
         For Each path In {file, file & ".gone"}
             Assert.Equal("?", findSignature("@goldi", path))
             Assert.Null(findSigForItems("@items{", path))
