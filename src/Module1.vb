@@ -274,7 +274,7 @@ Module Module1
             ' filled.
             Dim ourByteArray(loby) As Byte
             For j = 0 To loby - 1
-                ourByteArray(j) = CByte(reader.ReadByte())
+                ourByteArray(j) = reader.ReadByte()
             Next
             ' the bytes are assembled from the highest index down, so the first byte read is the
             ' low byte. Example: 2C 01 gives 0x012C = 300.
@@ -446,7 +446,7 @@ Module Module1
         If (tmp <= 4) Then
             Dim ourByteArray(tmp) As Byte
             For j = 0 To tmp - 1
-                ourByteArray(j) = CByte(reader.ReadByte())
+                ourByteArray(j) = reader.ReadByte()
             Next
             For j = tmp - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
@@ -468,7 +468,7 @@ Module Module1
             If (tmp <= 4) Then
                 Dim ourByteArray(tmp) As Byte
                 For x = 0 To tmp - 1
-                    ourByteArray(x) = CByte(reader.ReadByte())
+                    ourByteArray(x) = reader.ReadByte()
                 Next
                 For x = tmp - 1 To 0 Step -1
                     length = (length << 8) Or ourByteArray(x)
@@ -564,7 +564,7 @@ Module Module1
         If (loby <= 4) Then
             Dim ourByteArray(loby) As Byte
             For j = 0 To loby - 1
-                ourByteArray(j) = CByte(reader.ReadByte())
+                ourByteArray(j) = reader.ReadByte()
             Next
             For j = loby - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
@@ -722,7 +722,7 @@ Module Module1
         If (tmp <= 4) Then
             Dim ourByteArray(tmp) As Byte
             For j = 0 To tmp - 1
-                ourByteArray(j) = CByte(reader.ReadByte())
+                ourByteArray(j) = reader.ReadByte()
             Next
             For j = tmp - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
@@ -742,7 +742,7 @@ Module Module1
             If (tmp <= 4) Then
                 Dim ourByteArray(tmp) As Byte
                 For x = 0 To tmp - 1
-                    ourByteArray(x) = CByte(reader.ReadByte())
+                    ourByteArray(x) = reader.ReadByte()
                 Next
                 For x = tmp - 1 To 0 Step -1
                     length = (length << 8) Or ourByteArray(x)
@@ -814,7 +814,7 @@ Module Module1
         If (tmp <= 4) Then
             Dim ourByteArray(tmp) As Byte
             For j = 0 To tmp - 1
-                ourByteArray(j) = CByte(reader.ReadByte())
+                ourByteArray(j) = reader.ReadByte()
             Next
             For j = tmp - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
@@ -892,7 +892,7 @@ Module Module1
         If (tmp <= 4) Then
             Dim ourByteArray(tmp) As Byte
             For j = 0 To tmp - 1
-                ourByteArray(j) = CByte(reader.ReadByte())
+                ourByteArray(j) = reader.ReadByte()
             Next
             For j = tmp - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
