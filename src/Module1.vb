@@ -265,24 +265,24 @@ Module Module1
 
         'this is where the code all starts.
         'the length is the number of elements on the list as defined with the number of bytes of the integer that represents the value.
-        Dim loby As Byte = reader.ReadByte()
+        Dim header As Byte = reader.ReadByte()
         Dim length As Integer = 0
         ' header decoding. Examples: 02 2C 01 reads as 300, 0C reads as 12-5 = 7, and 00 reads as
         ' 0 with no payload bytes.
-        If (loby <= 4) Then
-            ' the VB bound is the upper index, so this holds loby+1 bytes; the last one is never
+        If (header <= 4) Then
+            ' the VB bound is the upper index, so this holds header+1 bytes; the last one is never
             ' filled.
-            Dim ourByteArray(loby) As Byte
-            For j = 0 To loby - 1
+            Dim ourByteArray(header) As Byte
+            For j = 0 To header - 1
                 ourByteArray(j) = reader.ReadByte()
             Next
             ' the bytes are assembled from the highest index down, so the first byte read is the
             ' low byte. Example: 2C 01 gives 0x012C = 300.
-            For j = loby - 1 To 0 Step -1
+            For j = header - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
             Next
         Else
-            length = loby - 5 'if it's not in the range specified in the format, then it's in the standard range of the last byte-5. when writing it, we will put it back to standard.
+            length = header - 5 'if it's not in the range specified in the format, then it's in the standard range of the last byte-5. when writing it, we will put it back to standard.
         End If
 
         Dim numOfSkillsRead As Integer = length
@@ -292,10 +292,10 @@ Module Module1
             ' each entry is a tag byte, a header byte and, only when the header is 0 to 4, that
             ' many payload bytes.
             reader.ReadByte()   'the code of the item is always 105, but we skip a byte here to get to the length of the integer.
-            loby = reader.ReadByte()
-            If (loby <= 4) Then
+            header = reader.ReadByte()
+            If (header <= 4) Then
                 ' headers above 4 carry the value themselves, so nothing more is read for them.
-                For z = 0 To loby - 1
+                For z = 0 To header - 1
                     reader.ReadByte()
                 Next
             End If
@@ -304,12 +304,12 @@ Module Module1
         length = skillCodes.Length 'we get the number of skills available
         ' BitConverter returns the bytes in machine order, low byte first on little-endian
         ' machines. The read side above assumes that order.
-        Dim sise() As Byte = BitConverter.GetBytes(length)
-        Dim sizeHolder As Byte = sise.Length
+        Dim valueBytes() As Byte = BitConverter.GetBytes(length)
+        Dim sizeHolder As Byte = valueBytes.Length
         ' trailing zero bytes are dropped, so sizeHolder is the number of significant bytes.
         ' Example: 300 gives 2C 01 00 00, so sizeHolder is 2.
-        For x = sise.Length - 1 To 0 Step -1
-            If sise(x) <> 0 Then
+        For x = valueBytes.Length - 1 To 0 Step -1
+            If valueBytes(x) <> 0 Then
                 Exit For
             Else
                 sizeHolder = sizeHolder - 1
@@ -320,31 +320,31 @@ Module Module1
         If sizeHolder > 1 Then  'if the number of available skills is more than one and it doesn't fit the negative range of the last byte
             writer.Write(sizeHolder)
             For x = 0 To sizeHolder - 1
-                writer.Write(sise(x))
+                writer.Write(valueBytes(x))
             Next
         ElseIf sizeHolder = 1 And length < 123 Then         'if the number of available skills is one and it fits the negative range of the last byte
-            sise(0) = sise(0) + 5
-            writer.Write(sise(0))
+            valueBytes(0) = valueBytes(0) + 5
+            writer.Write(valueBytes(0))
         ElseIf sizeHolder = 1 And length > 122 Then        'if the number of available skills is one and it fits the positive range of the last byte
             writer.Write(sizeHolder)
-            writer.Write(sise(0))
+            writer.Write(valueBytes(0))
         Else                                                'if the number of available skills is zero
             writer.Write(False)
         End If
 
-        Dim isTrue As Byte
+        Dim tag As Byte
         For y As Integer = 0 To skillCodes.Length - 1
             ' every entry gets the tag byte that the read side skips.
-            isTrue = 105
-            writer.Write(isTrue)
+            tag = 105
+            writer.Write(tag)
 
             ' CInt throws on text that isn't numeric. The leading space that Str adds in
             ' findSigForSkills still converts.
             length = CInt(skillCodes(y))
-            sise = BitConverter.GetBytes(length)
-            sizeHolder = sise.Length
-            For x = sise.Length - 1 To 0 Step -1
-                If sise(x) <> 0 Then
+            valueBytes = BitConverter.GetBytes(length)
+            sizeHolder = valueBytes.Length
+            For x = valueBytes.Length - 1 To 0 Step -1
+                If valueBytes(x) <> 0 Then
                     Exit For
                 Else
                     sizeHolder = sizeHolder - 1
@@ -353,14 +353,14 @@ Module Module1
             If sizeHolder > 1 Then
                 writer.Write(sizeHolder)
                 For x = 0 To sizeHolder - 1
-                    writer.Write(sise(x))
+                    writer.Write(valueBytes(x))
                 Next
             ElseIf sizeHolder = 1 And length < 123 Then
-                sise(0) = sise(0) + 5
-                writer.Write(sise(0))
+                valueBytes(0) = valueBytes(0) + 5
+                writer.Write(valueBytes(0))
             ElseIf sizeHolder = 1 And length > 122 Then
                 writer.Write(sizeHolder)
-                writer.Write(sise(0))
+                writer.Write(valueBytes(0))
             Else
                 writer.Write(False)
             End If
@@ -441,18 +441,18 @@ Module Module1
             Return Nothing
         End If
 
-        Dim tmp As Byte = reader.ReadByte()
+        Dim header As Byte = reader.ReadByte()
         Dim length As Integer = 0
-        If (tmp <= 4) Then
-            Dim ourByteArray(tmp) As Byte
-            For j = 0 To tmp - 1
+        If (header <= 4) Then
+            Dim ourByteArray(header) As Byte
+            For j = 0 To header - 1
                 ourByteArray(j) = reader.ReadByte()
             Next
-            For j = tmp - 1 To 0 Step -1
+            For j = header - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
             Next
         Else
-            length = tmp - 5
+            length = header - 5
         End If
 
         Dim numSkill As Integer = length
@@ -464,17 +464,17 @@ Module Module1
             length = 0
             ' the tag byte is skipped without being checked.
             reader.ReadByte()
-            tmp = reader.ReadByte()
-            If (tmp <= 4) Then
-                Dim ourByteArray(tmp) As Byte
-                For x = 0 To tmp - 1
+            header = reader.ReadByte()
+            If (header <= 4) Then
+                Dim ourByteArray(header) As Byte
+                For x = 0 To header - 1
                     ourByteArray(x) = reader.ReadByte()
                 Next
-                For x = tmp - 1 To 0 Step -1
+                For x = header - 1 To 0 Step -1
                     length = (length << 8) Or ourByteArray(x)
                 Next
             Else
-                length = tmp - 5
+                length = header - 5
             End If
             itemsCodeAndN(y) = Str(length)
         Next
@@ -559,18 +559,18 @@ Module Module1
 
         'this is where the code all starts.
         'the length is the number of elements on the list as defined with the number of bytes of the integer that represents the value.
-        Dim loby As Byte = reader.ReadByte()
+        Dim header As Byte = reader.ReadByte()
         Dim length As Integer = 0
-        If (loby <= 4) Then
-            Dim ourByteArray(loby) As Byte
-            For j = 0 To loby - 1
+        If (header <= 4) Then
+            Dim ourByteArray(header) As Byte
+            For j = 0 To header - 1
                 ourByteArray(j) = reader.ReadByte()
             Next
-            For j = loby - 1 To 0 Step -1
+            For j = header - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
             Next
         Else
-            length = loby - 5 'if it's not in the range specified in the format, then it's in the standard range of the last byte-5. when writing it, we will put it back to standard.
+            length = header - 5 'if it's not in the range specified in the format, then it's in the standard range of the last byte-5. when writing it, we will put it back to standard.
         End If
 
         Dim numSkillRead As Integer = length
@@ -578,9 +578,9 @@ Module Module1
         For j = 0 To numSkillRead * 2 - 1
             length = 0
             reader.ReadByte()   'the code of the item is always 105, but we skip a byte here to get to the length of the integer.
-            loby = reader.ReadByte()
-            If (loby <= 4) Then
-                For z = 0 To loby - 1
+            header = reader.ReadByte()
+            If (header <= 4) Then
+                For z = 0 To header - 1
                     reader.ReadByte()
                 Next
             End If
@@ -589,10 +589,10 @@ Module Module1
         ' the count written is half the number of entries. For example, 6 strings give a count of
         ' 3.
         length = CInt(itemsCodeAndN.Length / 2) 'we get the number of items available
-        Dim sise() As Byte = BitConverter.GetBytes(length)
-        Dim sizeHolder As Byte = sise.Length
-        For x = sise.Length - 1 To 0 Step -1
-            If sise(x) <> 0 Then
+        Dim valueBytes() As Byte = BitConverter.GetBytes(length)
+        Dim sizeHolder As Byte = valueBytes.Length
+        For x = valueBytes.Length - 1 To 0 Step -1
+            If valueBytes(x) <> 0 Then
                 Exit For
             Else
                 sizeHolder = sizeHolder - 1
@@ -601,30 +601,30 @@ Module Module1
         If sizeHolder > 1 Then  'if the number of available items is more than one and it doesn't fit the negative range of the last byte
             writer.Write(sizeHolder)
             For x = 0 To sizeHolder - 1
-                writer.Write(sise(x))
+                writer.Write(valueBytes(x))
             Next
         ElseIf sizeHolder = 1 And length < 123 Then         'if the number of available items is one and it fits the negative range of the last byte
-            sise(0) = sise(0) + 5
-            writer.Write(sise(0))
+            valueBytes(0) = valueBytes(0) + 5
+            writer.Write(valueBytes(0))
         ElseIf sizeHolder = 1 And length > 122 Then        'if the number of available items is one and it fits the positive range of the last byte
             writer.Write(sizeHolder)
-            writer.Write(sise(0))
+            writer.Write(valueBytes(0))
         Else                                                'if the number of available items is zero
             writer.Write(False)
         End If
 
-        Dim isTrue As Byte
+        Dim tag As Byte
         ' every string is written as its own tagged entry, so the number of entries written is
         ' twice the count written above.
         For y As Integer = 0 To itemsCodeAndN.Length - 1
-            isTrue = 105
-            writer.Write(isTrue)
+            tag = 105
+            writer.Write(tag)
 
             length = CInt(itemsCodeAndN(y))
-            sise = BitConverter.GetBytes(length)
-            sizeHolder = sise.Length
-            For x = sise.Length - 1 To 0 Step -1
-                If sise(x) <> 0 Then
+            valueBytes = BitConverter.GetBytes(length)
+            sizeHolder = valueBytes.Length
+            For x = valueBytes.Length - 1 To 0 Step -1
+                If valueBytes(x) <> 0 Then
                     Exit For
                 Else
                     sizeHolder = sizeHolder - 1
@@ -633,14 +633,14 @@ Module Module1
             If sizeHolder > 1 Then
                 writer.Write(sizeHolder)
                 For x = 0 To sizeHolder - 1
-                    writer.Write(sise(x))
+                    writer.Write(valueBytes(x))
                 Next
             ElseIf sizeHolder = 1 And length < 123 Then
-                sise(0) = sise(0) + 5
-                writer.Write(sise(0))
+                valueBytes(0) = valueBytes(0) + 5
+                writer.Write(valueBytes(0))
             ElseIf sizeHolder = 1 And length > 122 Then
                 writer.Write(sizeHolder)
-                writer.Write(sise(0))
+                writer.Write(valueBytes(0))
             Else
                 writer.Write(False)
             End If
@@ -717,18 +717,18 @@ Module Module1
             Return Nothing
         End If
 
-        Dim tmp As Byte = reader.ReadByte()
+        Dim header As Byte = reader.ReadByte()
         Dim length As Integer = 0
-        If (tmp <= 4) Then
-            Dim ourByteArray(tmp) As Byte
-            For j = 0 To tmp - 1
+        If (header <= 4) Then
+            Dim ourByteArray(header) As Byte
+            For j = 0 To header - 1
                 ourByteArray(j) = reader.ReadByte()
             Next
-            For j = tmp - 1 To 0 Step -1
+            For j = header - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
             Next
         Else
-            length = tmp - 5
+            length = header - 5
         End If
         Dim numItem As Integer = length
         ' the array holds two entries per item; a count of 0 gives a zero-length array.
@@ -738,17 +738,17 @@ Module Module1
 
             length = 0
             reader.ReadByte()
-            tmp = reader.ReadByte()
-            If (tmp <= 4) Then
-                Dim ourByteArray(tmp) As Byte
-                For x = 0 To tmp - 1
+            header = reader.ReadByte()
+            If (header <= 4) Then
+                Dim ourByteArray(header) As Byte
+                For x = 0 To header - 1
                     ourByteArray(x) = reader.ReadByte()
                 Next
-                For x = tmp - 1 To 0 Step -1
+                For x = header - 1 To 0 Step -1
                     length = (length << 8) Or ourByteArray(x)
                 Next
             Else
-                length = tmp - 5
+                length = header - 5
             End If
             itemsCodeAndN(y) = Str(length)
         Next
@@ -809,18 +809,18 @@ Module Module1
         End If
 
         ' only the value is read here; no tag byte comes before it.
-        Dim tmp As Byte = reader.ReadByte()
+        Dim header As Byte = reader.ReadByte()
         Dim length As Integer = 0
-        If (tmp <= 4) Then
-            Dim ourByteArray(tmp) As Byte
-            For j = 0 To tmp - 1
+        If (header <= 4) Then
+            Dim ourByteArray(header) As Byte
+            For j = 0 To header - 1
                 ourByteArray(j) = reader.ReadByte()
             Next
-            For j = tmp - 1 To 0 Step -1
+            For j = header - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
             Next
         Else
-            length = tmp - 5
+            length = header - 5
         End If
         reader.Close()
         f_stream.Close()
@@ -887,18 +887,18 @@ Module Module1
             Return "?"
         End If
 
-        Dim tmp As Byte = reader.ReadByte()
+        Dim header As Byte = reader.ReadByte()
         Dim length As Integer = 0
-        If (tmp <= 4) Then
-            Dim ourByteArray(tmp) As Byte
-            For j = 0 To tmp - 1
+        If (header <= 4) Then
+            Dim ourByteArray(header) As Byte
+            For j = 0 To header - 1
                 ourByteArray(j) = reader.ReadByte()
             Next
-            For j = tmp - 1 To 0 Step -1
+            For j = header - 1 To 0 Step -1
                 length = (length << 8) Or ourByteArray(j)
             Next
         Else
-            length = tmp - 5
+            length = header - 5
         End If
         reader.Close()
         f_stream.Close()
@@ -986,12 +986,12 @@ Module Module1
         End If
 
         'this is where the code all starts.
-        Dim loby As Byte = reader.ReadByte()
+        Dim header As Byte = reader.ReadByte()
         j = j + 1
         ' the old value's header and payload are read and thrown away. The new encoding can be
         ' shorter or longer, so the file length can change.
-        If (loby <= 4) Then
-            For z = 0 To loby - 1
+        If (header <= 4) Then
+            For z = 0 To header - 1
                 reader.ReadByte()
                 j = j + 1
             Next
@@ -999,10 +999,10 @@ Module Module1
 
         ' same encoding as the list counts in writeSkills. Example: value 300 is written as 02 2C
         ' 01.
-        Dim sise() As Byte = BitConverter.GetBytes(value)
-        Dim sizeHolder As Byte = sise.Length
-        For x = sise.Length - 1 To 0 Step -1
-            If sise(x) <> 0 Then
+        Dim valueBytes() As Byte = BitConverter.GetBytes(value)
+        Dim sizeHolder As Byte = valueBytes.Length
+        For x = valueBytes.Length - 1 To 0 Step -1
+            If valueBytes(x) <> 0 Then
                 Exit For
             Else
                 sizeHolder = sizeHolder - 1
@@ -1012,14 +1012,14 @@ Module Module1
         If sizeHolder > 1 Then  'if the number  more than one and it doesn't fit the negative range of the last byte
             writer.Write(sizeHolder)
             For x = 0 To sizeHolder - 1
-                writer.Write(sise(x))
+                writer.Write(valueBytes(x))
             Next
         ElseIf sizeHolder = 1 And value < 123 Then         'if the number  is one and it fits the negative range of the last byte
-            sise(0) = sise(0) + 5
-            writer.Write(sise(0))
+            valueBytes(0) = valueBytes(0) + 5
+            writer.Write(valueBytes(0))
         ElseIf sizeHolder = 1 And value > 122 Then        'if the number  is one and it fits the positive range of the last byte
             writer.Write(sizeHolder)
-            writer.Write(sise(0))
+            writer.Write(valueBytes(0))
         Else                                                'if the number is zero
             writer.Write(False)
         End If
@@ -1117,11 +1117,11 @@ Module Module1
         End If
 
         'this is where the code all starts.
-        Dim loby As Byte = reader.ReadByte()
+        Dim header As Byte = reader.ReadByte()
         j = j + 1
         ' a header above 4 holds the value itself, so there are no payload bytes to skip.
-        If (loby <= 4) Then
-            For z = 0 To loby - 1
+        If (header <= 4) Then
+            For z = 0 To header - 1
                 reader.ReadByte()
                 j = j + 1
             Next
@@ -1129,10 +1129,10 @@ Module Module1
 
         ' the new value can take a different number of bytes than the old one, so everything after
         ' it may move.
-        Dim sise() As Byte = BitConverter.GetBytes(value)
-        Dim sizeHolder As Byte = sise.Length
-        For x = sise.Length - 1 To 0 Step -1
-            If sise(x) <> 0 Then
+        Dim valueBytes() As Byte = BitConverter.GetBytes(value)
+        Dim sizeHolder As Byte = valueBytes.Length
+        For x = valueBytes.Length - 1 To 0 Step -1
+            If valueBytes(x) <> 0 Then
                 Exit For
             Else
                 sizeHolder = sizeHolder - 1
@@ -1141,14 +1141,14 @@ Module Module1
         If sizeHolder > 1 Then  'if the number  more than one and it doesn't fit the negative range of the last byte
             writer.Write(sizeHolder)
             For x = 0 To sizeHolder - 1
-                writer.Write(sise(x))
+                writer.Write(valueBytes(x))
             Next
         ElseIf sizeHolder = 1 And value < 123 Then         'if the number  is one and it fits the negative range of the last byte
-            sise(0) = sise(0) + 5
-            writer.Write(sise(0))
+            valueBytes(0) = valueBytes(0) + 5
+            writer.Write(valueBytes(0))
         ElseIf sizeHolder = 1 And value > 122 Then        'if the number  is one and it fits the positive range of the last byte
             writer.Write(sizeHolder)
-            writer.Write(sise(0))
+            writer.Write(valueBytes(0))
         Else                                                'if the number is zero
             writer.Write(False)
         End If
