@@ -408,20 +408,20 @@ Module Module1
             Return Nothing
         End Try
 
-        Dim foundItemSign As Boolean = False
+        Dim foundSkillsSign As Boolean = False
         Dim j As Integer
         'Here is where the search happens. We run over the file, looking for the text given as argument, character by character. If we find what we were looking for, we break the search and read the length (and codeAndAmount of the skill at the same time)
         j = 0
-        While Not foundItemSign And j < reader.BaseStream.Length - 1
+        While Not foundSkillsSign And j < reader.BaseStream.Length - 1
             If reader.ReadByte() = signFromBytes(0) Then
 
-                foundItemSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
+                foundSkillsSign = signFromBytes.Length = 1  'a one-byte marker is found by its first byte alone.
                 For x As Integer = 1 To signFromBytes.Length - 1
                     If reader.BaseStream.Position = reader.BaseStream.Length Then Exit For  'a partial match at the end of the file is no match.
                     If reader.ReadByte() = signFromBytes(x) Then
                         j = j + 1
                         If x = signFromBytes.Length - 1 Then
-                            foundItemSign = True
+                            foundSkillsSign = True
                             Exit For
                         End If
                     Else    'if any subsequent letter in the search fails, go back to the byte after the first one and search on from there.
@@ -435,7 +435,7 @@ Module Module1
             j = j + 1
         End While
 
-        If Not foundItemSign Then
+        If Not foundSkillsSign Then
             reader.Close()
             f_stream.Close()
             Return Nothing
@@ -457,7 +457,7 @@ Module Module1
 
         Dim numSkill As Integer = length
         ' a count of 0 gives a zero-length array, not Nothing.
-        Dim itemsCodeAndN(numSkill - 1) As String
+        Dim skillCodes(numSkill - 1) As String
        
         For y As Integer = 0 To numSkill - 1
 
@@ -476,11 +476,11 @@ Module Module1
             Else
                 length = header - 5
             End If
-            itemsCodeAndN(y) = Str(length)
+            skillCodes(y) = Str(length)
         Next
         reader.Close()
         f_stream.Close()
-        Return itemsCodeAndN
+        Return skillCodes
     End Function
 
     ''' <summary>
@@ -573,9 +573,9 @@ Module Module1
             length = header - 5 'if it's not in the range specified in the format, then it's in the standard range of the last byte-5. when writing it, we will put it back to standard.
         End If
 
-        Dim numSkillRead As Integer = length
+        Dim numItemsRead As Integer = length
         'we read the items.
-        For j = 0 To numSkillRead * 2 - 1
+        For j = 0 To numItemsRead * 2 - 1
             length = 0
             reader.ReadByte()   'the code of the item is always 105, but we skip a byte here to get to the length of the integer.
             header = reader.ReadByte()
