@@ -467,33 +467,33 @@ Public Class Form1
         ' mode, and read-only cells never are.
         If dgc.IsInEditMode Then
             ' Get the new value from the editing control. 
-            Dim boundCell As Control = dgv.EditingControl
-            Dim tempItems As Integer
+            Dim editingControl As Control = dgv.EditingControl
+            Dim checkedValue As Integer
             Try
                 ' Val reads only the leading number. "abc" gives 0 and "12.5" rounds to 12. "1e12"
                 ' gives a Double too large for Integer, so the conversion throws and the value is
                 ' capped.
-                tempItems = Val(boundCell.Text)
+                checkedValue = Val(editingControl.Text)
             Catch ex As OverflowException
-                tempItems = 999999999
+                checkedValue = 999999999
             End Try
 
             ' A negative value is made positive, so "-5" becomes 5. Anything at or above 999999999
             ' is held at that cap.
-            If tempItems < 0 Then
-                tempItems = tempItems * -1
-            ElseIf tempItems >= 999999999 Then
-                tempItems = 999999999
+            If checkedValue < 0 Then
+                checkedValue = checkedValue * -1
+            ElseIf checkedValue >= 999999999 Then
+                checkedValue = 999999999
             End If
             ' Mono commits the text as it was typed after this event, so a number that the check
             ' changed is set again once that is done. An unchanged one is left alone: a button
             ' that took the focus from the cell may have set a new value by then.
-            If boundCell.Text <> CStr(tempItems) Then
-                dgv.BeginInvoke(Sub() dgc.Value = tempItems)
+            If editingControl.Text <> CStr(checkedValue) Then
+                dgv.BeginInvoke(Sub() dgc.Value = checkedValue)
             End If
             ' The limited value is written back into the editing control, so the cell commits the
             ' adjusted number rather than what was typed.
-            boundCell.Text = tempItems
+            editingControl.Text = checkedValue
         End If
     End Sub
 
